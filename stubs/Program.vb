@@ -55,7 +55,8 @@ Module Program
     End Sub
     
     ''' <summary>
-    ''' Carries out one operation and gives the content of its Result element.
+    ''' Carries out one operation and gives the content of its Result element. An operation
+    ''' without a number parameter reads the whole inbox, as its number is then Nothing.
     ''' </summary>
     Private Function Perform(account As SmsAccount, operation As String, request As XElement) As Object
         Select Case operation
@@ -67,27 +68,17 @@ Module Program
                 Return account.Status(XmlConvert.ToInt64(Parameter(request, "messageId")))
             Case "getMessageStatuses"
                 Return Items(request, "messageId").Select(Function(id) New XElement(Tempuri + "int", account.Status(XmlConvert.ToInt64(id))))
-            Case "getAllReciveSMS"
-                Return Infos(account.Received(Nothing))
-            Case "getAllReciveSMSWithNumber"
+            Case "getAllReciveSMS", "getAllReciveSMSWithNumber"
                 Return Infos(account.Received(Parameter(request, "number")))
-            Case "getAllReciveSMSOnDate"
-                Return Infos(account.ReceivedBetween(Nothing, Parameter(request, "startDate"), Parameter(request, "startTime"), Parameter(request, "endDate"), Parameter(request, "endTime")))
-            Case "getReciveSMSWithNumberOnDate"
+            Case "getAllReciveSMSOnDate", "getReciveSMSWithNumberOnDate"
                 Return Infos(account.ReceivedBetween(Parameter(request, "number"), Parameter(request, "startDate"), Parameter(request, "startTime"), Parameter(request, "endDate"), Parameter(request, "endTime")))
             Case "getReciveSMSOnReciveID"
                 Return Infos(account.ReceivedWithId(XmlConvert.ToInt64(Parameter(request, "reciveID"))))
-            Case "getLastReciveSMS"
-                Return Infos(account.Newest(Nothing, XmlConvert.ToInt32(Parameter(request, "numberOfRecive"))))
-            Case "getLastReciveSMSWithNumber"
+            Case "getLastReciveSMS", "getLastReciveSMSWithNumber"
                 Return Infos(account.Newest(Parameter(request, "number"), XmlConvert.ToInt32(Parameter(request, "numberOfRecive"))))
-            Case "GetTotalUnreadSMS"
-                Return account.Unread(Nothing).Count()
-            Case "GetTotalUnreadSMSWithNumber"
+            Case "GetTotalUnreadSMS", "GetTotalUnreadSMSWithNumber"
                 Return account.Unread(Parameter(request, "ReceiveNumber")).Count()
-            Case "GetUnreadSMS"
-                Return Infos(account.TakeUnread(Nothing, XmlConvert.ToInt32(Parameter(request, "Count"))))
-            Case "GetUnreadSMSWithNumber"
+            Case "GetUnreadSMS", "GetUnreadSMSWithNumber"
                 Return Infos(account.TakeUnread(Parameter(request, "ReceiveNumber"), XmlConvert.ToInt32(Parameter(request, "Count"))))
             Case "setSendSMSOnDateTime"
                 Return account.Schedule(Parameter(request, "senderNumber"), Parameter(request, "messageBody"), Items(request, "recipientNumbers"),
