@@ -50,8 +50,13 @@ Module Program
         Dim bytes = Text.Encoding.UTF8.GetBytes(envelope.ToString(SaveOptions.DisableFormatting))
         response.ContentType = "text/xml; charset=utf-8"
         response.ContentLength64 = bytes.Length
-        response.OutputStream.Write(bytes, 0, bytes.Length)
-        response.Close()
+        Try
+            response.OutputStream.Write(bytes, 0, bytes.Length)
+            response.Close()
+        Catch gone As IO.IOException
+            ' The caller went away before its answer was written, as a cancelled call does.
+            response.Abort()
+        End Try
     End Sub
     
     ''' <summary>

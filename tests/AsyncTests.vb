@@ -117,6 +117,22 @@ Public Class AsyncTests
         Assert.Equal(service.getCredit(Username, Password, Domain), Result(Of Decimal)("kept"))
     End Sub
     
+    ''' <summary>
+    ''' Calls cancelled while the service may be answering them leave it answering the next.
+    ''' </summary>
+    <Fact>
+    Public Sub CallsCancelledWhileTheServiceAnswersLeaveItRunning()
+        For wait = 0 To 30
+            Dim states = Enumerable.Range(0, 5).Select(Function(i) New Object()).ToArray()
+            For Each state In states
+                service.getCreditAsync(Username, Password, Domain, state)
+            Next
+            Threading.Thread.Sleep(wait)
+            Array.ForEach(states, AddressOf service.CancelAsync)
+        Next
+        Assert.True(service.getCredit(Username, Password, Domain) >= 0)
+    End Sub
+    
     <Fact>
     Public Sub WrongPasswordIsSoapExceptionOrError()
         Assert.Throws(Of SoapException)(Function() service.getCredit(Username, "wrong", Domain))
