@@ -108,10 +108,17 @@ Public Class AsyncTests
     Public Sub CancelAsyncCancelsOnlyTheCallWithThatUserState()
         AddHandler service.getCreditCompleted, Sub(s, e) Record(e)
         Dim cancelled As New Object()
+        ' The call to cancel goes to a listener that never answers, so it is still pending.
+        Dim silent As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        silent.Start()
+        Dim stub = service.Url
+        service.Url = "http://localhost:" & CType(silent.LocalEndpoint, Net.IPEndPoint).Port & "/smsWebService.asmx"
         service.getCreditAsync(Username, Password, Domain, cancelled)
+        service.Url = stub
         service.getCreditAsync(Username, Password, Domain, "kept")
         service.CancelAsync(cancelled)
         AwaitCompleted(2)
+        silent.Stop()
         Assert.True(completed(cancelled).Cancelled)
         Assert.Throws(Of InvalidOperationException)(Function() CType(completed(cancelled), getCreditCompletedEventArgs).Result)
         Assert.Equal(service.getCredit(Username, Password, Domain), Result(Of Decimal)("kept"))
